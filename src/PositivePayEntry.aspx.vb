@@ -176,6 +176,7 @@ Partial Class PositivePayEntry
             If result.Contains("1") Then
                 Clear()
                 BindAccountGrid()
+                checked_changed()
                 MessageBox.Show("Positive Pay Registered successfully")
             Else
                 MessageBox.Show(New String(result.ToCharArray))

@@ -12,6 +12,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()> _
     Public Class positivepayentry_aspx
         Inherits Global.PositivePayEntry
+        Implements System.Web.SessionState.IRequiresSessionState
 
         ''' <summary>
         ''' This flag is Shared, so the string resource and the dependency list are loaded once per
