@@ -72,14 +72,14 @@ Public Class PositivePayTests
     Public Sub RegisteringRecordsTheChequeAndRefusesItsNumberTwice()
         Dim browser As New Browser(1001)
         Dim chequeNumber As String = NewChequeNumber()
-        browser.Type(chequeNumber, "12/31/2026", "1500.25", "John Smith")
+        browser.Type(chequeNumber, Today, "1500.25", "John Smith")
         browser.Click("uxSubmit")
         Assert.Equal("Positive Pay Registered successfully", browser.Message())
         AssertFieldsCleared(browser)
         Assert.Equal(String.Join(vbLf, "@p_AccountId : 101", "@p_LoginOrgElementId : 11", "@p_EntryDate : " & Today, "@p_ChequeNo : " & chequeNumber,
-                                 "@p_ChequeDate : 12/31/2026", "@p_ChequeAmount : 1500.25", "@p_PayeeName : John Smith", "@p_Channel : 3", "@p_userId : 7",
+                                 "@p_ChequeDate : " & Today, "@p_ChequeAmount : 1500.25", "@p_PayeeName : John Smith", "@p_Channel : 3", "@p_userId : 7",
                                  "@p_Mode : 0", "@error : "), Recorded(chequeNumber))
-        browser.Type(chequeNumber, "12/31/2026", "99", "Someone Else")
+        browser.Type(chequeNumber, Today, "99", "Someone Else")
         browser.Click("uxSubmit")
         Assert.Equal("Cheque number already registered for this account", browser.Message())
         Assert.DoesNotContain("Someone Else", Recorded(chequeNumber))
