@@ -38,7 +38,7 @@ Partial Class PositivePayEntry
     Public Sub BindAccountGrid()
         uxHelpDeskMV.SetActiveView(uxAccountDetailsGridView)
         Dim dsAccounts As DataSet
-        dsAccounts = CType(Session("HelpDesk_AccountList"), DataSet)
+        dsAccounts = CType(Session("HelpDesk_AccountList"), DataSet).Copy()
         If dsAccounts.Tables("Account").Rows.Count > 0 Then
             If dsAccounts.Tables("Account").Select("AccountTypeCode IN (78,79,82) ").Length > 0 Then
                 Dim dtacc1 As System.Data.DataTable
@@ -122,12 +122,12 @@ Partial Class PositivePayEntry
                     ViewState.Add("accountId", hfaccountid.Value)
                     ViewState.Add("orgid", orgID)
 
-                    If ViewState("accountId") Is Nothing Then
-                        uxSubmit.Enabled = False
-                    End If
-
                 End If
             Next
+
+            If ViewState("accountId") Is Nothing Then
+                uxSubmit.Enabled = False
+            End If
 
 
         Catch ex As Exception
@@ -173,7 +173,7 @@ Partial Class PositivePayEntry
 
             Dim result As String = positivepayproxy.RegisterPositivePay(GenerateXMLForValidation().ToString)
 
-            If result.Contains("1") Then
+            If result = "1" Then
                 Clear()
                 BindAccountGrid()
                 checked_changed()

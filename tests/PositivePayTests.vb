@@ -81,7 +81,7 @@ Public Class PositivePayTests
                                  "@p_Mode : 0", "@error : "), Recorded(chequeNumber))
         browser.Type(chequeNumber, Today, "99", "Someone Else")
         browser.Click("uxSubmit")
-        Assert.Equal("Cheque number already registered for this account", browser.Message())
+        Assert.Equal("Cheque number already registered for account 101", browser.Message())
         Assert.DoesNotContain("Someone Else", Recorded(chequeNumber))
     End Sub
 

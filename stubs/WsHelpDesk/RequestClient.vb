@@ -10,7 +10,7 @@ Namespace MelleLio.WsHelpDesk.Proxy
         Private Shared ReadOnly RecordLock As New Object
 
         ''' <summary>
-        ''' Answers "1" when the cheque is registered, else a message that holds no digit.
+        ''' Answers "1" when the cheque is registered, else the reason it is refused.
         ''' </summary>
         Public Function RegisterPositivePay(ByVal request As String) As String
             Dim values As Dictionary(Of String, String) = ReadValues(request, "|"c)
@@ -27,7 +27,7 @@ Namespace MelleLio.WsHelpDesk.Proxy
                     For Each registration As String In IO.File.ReadAllText(file).Split(New String() {vbLf & vbLf}, StringSplitOptions.RemoveEmptyEntries)
                         Dim registered As Dictionary(Of String, String) = ReadValues(registration, CChar(vbLf))
                         If registered("@p_AccountId") = values("@p_AccountId") AndAlso registered("@p_ChequeNo") = values("@p_ChequeNo") Then
-                            Return "Cheque number already registered for this account"
+                            Return "Cheque number already registered for account " & values("@p_AccountId")
                         End If
                     Next
                 End If
