@@ -72,9 +72,9 @@ Partial Class PositivePayEntry
 
         PageHelper.ResetControls(eControlState.Clear, uxChequeNumber, uxChequeAmount, uxPayeeName)
 
-        uxChequeDate.Text = Date.Parse(Now.Date())
+        uxChequeDate.Text = Now.Date
     End Sub
-    Private Sub uxAccoutDetailsGrid_RowEditing(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewEditEventArgs) Handles uxaccountdetailsGV.RowEditing
+    Private Sub uxaccountdetailsGV_RowEditing(ByVal sender As Object, ByVal e As System.Web.UI.WebControls.GridViewEditEventArgs) Handles uxaccountdetailsGV.RowEditing
 
         If CType(uxaccountdetailsGV.Rows(e.NewEditIndex).FindControl("uxShowBalance"), LinkButton).Text = "Show Balance" Then
             Dim strBalance As String = CType(uxaccountdetailsGV.Rows(e.NewEditIndex).FindControl("hdBalance"), HiddenField).Value
@@ -93,7 +93,6 @@ Partial Class PositivePayEntry
     Public Sub checked_changed()
         Try
 
-            Dim dsaccount As New DataSet
             Dim rowindex As Integer
             Dim hfaccountid As HiddenField
             Dim radioselect As RadioButton
@@ -102,15 +101,15 @@ Partial Class PositivePayEntry
 
                 radioselect = CType(uxaccountdetailsGV.Rows(rowindex).Cells(0).FindControl("uxselectrdo"), RadioButton)
                 hfaccountid = CType(uxaccountdetailsGV.Rows(rowindex).Cells(0).FindControl("hidgridaccountId"), HiddenField)
-                orgID = Convert.ToInt64(Convert.ToInt32(uxaccountdetailsGV.DataKeys(rowindex)("OrgElementId")))
+                orgID = Convert.ToInt32(uxaccountdetailsGV.DataKeys(rowindex)("OrgElementId"))
 
 
                 If radioselect.Checked Then
 
-                    Dim dt As DataSet
-                    dt = CType(Session("HelpDesk_AccountList"), DataSet)
+                    Dim dsAccounts As DataSet
+                    dsAccounts = CType(Session("HelpDesk_AccountList"), DataSet)
 
-                    For Each dr As DataRow In dt.Tables("account").Rows
+                    For Each dr As DataRow In dsAccounts.Tables("account").Rows
 
                         If CInt(dr("accountid")) = CInt(hfaccountid.Value) Then
                             uxAccountNumberForDisplay.Text = dr("AccountNumberWithHead")
@@ -131,7 +130,7 @@ Partial Class PositivePayEntry
 
 
         Catch ex As Exception
-            Response.Redirect("~/Error.aspx?id=" & Server.UrlEncode("Error from -> pr_hd_getAccountDetails") & "", True)
+            Response.Redirect("~/Error.aspx?id=" & Server.UrlEncode("Error from -> pr_hd_getAccountDetails"), True)
         End Try
 
     End Sub
@@ -179,7 +178,7 @@ Partial Class PositivePayEntry
                 checked_changed()
                 MessageBox.Show("Positive Pay Registered successfully")
             Else
-                MessageBox.Show(New String(result.ToCharArray))
+                MessageBox.Show(result)
             End If
             positivepayproxy.Close()
 
